@@ -1,0 +1,86 @@
+Module FFSW
+
+    ' Below you will find the sub routine that will watch files for activity
+    Sub FileSysWatchers1xCreation()
+        ' VB array bounds are inclusive, so the array has Count + 1 slots and the last stays
+        ' empty.
+        Dim count As Integer, fsw(Form_Main.FilePath1Listbox.Items.Count) As IO.FileSystemWatcher
+
+        ' File1Listbox is read at the same index, so it needs at least as many items as
+        ' FilePath1Listbox.
+        For count = 0 To Form_Main.FilePath1Listbox.Items.Count - 1
+            fsw(count) = New IO.FileSystemWatcher
+
+            Dim Path As String = Form_Main.FilePath1Listbox.Items.Item(count).ToString
+            Dim Name As String = Form_Main.File1Listbox.Items.Item(count).ToString
+
+            ' Path must name an existing folder, or the assignment throws.
+            fsw(count).Path = Path
+            fsw(count).EnableRaisingEvents = True
+            fsw(count).IncludeSubdirectories = False
+            ' The filter is a bare file name, so only that one file in that folder raises events.
+            fsw(count).Filter = Name
+            fsw(count).NotifyFilter = IO.NotifyFilters.LastWrite
+            AddHandler fsw(count).Changed, AddressOf FSW1Changed
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' fsyncing1 and fsyncing2 stop the two directions from echoing: while one side copies, the
+    ''' other side's handler skips the change its copy causes.
+    ''' </summary>
+    Sub FSW1Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
+        Dim dir As String = e.FullPath
+
+        If My.Settings.fsyncing2 < 1 Then
+            My.Settings.fsyncing1 += 1
+            Dim sync1 As String, sync2 As String
+            ' A missing marker beside the changed file throws here.
+            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+            ' The marker text must contain a backslash, or Remove(-1) throws.
+            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+            My.Computer.FileSystem.CopyFile(file1, file2, True)
+            ' Keeping fsyncing1 raised for 5 seconds covers the Changed events this copy raises on
+            ' side 2, which would otherwise copy straight back.
+            System.Threading.Thread.Sleep(5000)
+            My.Settings.fsyncing1 -= 1
+        End If
+    End Sub
+    Sub FileSysWatchers2xCreation()
+        Dim count As Integer, fsw(Form_Main.FilePath2Listbox.Items.Count) As IO.FileSystemWatcher
+
+        For count = 0 To Form_Main.FilePath2Listbox.Items.Count - 1
+            fsw(count) = New IO.FileSystemWatcher
+
+            Dim Path As String = Form_Main.FilePath2Listbox.Items.Item(count).ToString
+            Dim Name As String = Form_Main.File2Listbox.Items.Item(count).ToString
+
+            fsw(count).Path = Path
+            fsw(count).EnableRaisingEvents = True
+            fsw(count).IncludeSubdirectories = False
+            fsw(count).Filter = Name
+            fsw(count).NotifyFilter = IO.NotifyFilters.LastWrite
+            AddHandler fsw(count).Changed, AddressOf FSW2Changed
+        Next
+    End Sub
+
+    Sub FSW2Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
+        Dim dir As String = e.FullPath
+
+        If My.Settings.fsyncing1 < 1 Then
+            My.Settings.fsyncing2 += 1
+            Dim sync1 As String, sync2 As String
+            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+            ' Copies side 2 over side 1, the reverse of FSW1Changed.
+            My.Computer.FileSystem.CopyFile(file2, file1, True)
+            System.Threading.Thread.Sleep(5000)
+            My.Settings.fsyncing2 -= 1
+        End If
+    End Sub
+
+End Module

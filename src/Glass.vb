@@ -1,0 +1,13 @@
+Module Glass
+    Public Sub EnableGlass()
+        Dim rtaGlassEffect As New rtaGlassEffectsLib.rtaGlassEffect
+        ' Major version 6 is Windows Vista and every later release, so this is also true on Vista.
+        Dim iswinsevenorlater As Boolean = (Environment.OSVersion.Version.Major >= 6)
+        rtaGlassEffect.TopBarSize = 122
+        If iswinsevenorlater Then
+            rtaGlassEffect.ShowEffect(Form_Main, Form_Main.Lblsyncit, Form_Main.Syncit_FormLogo)
+
+        End If
+
+    End Sub
+End Module
