@@ -38,26 +38,29 @@ Module FSW
     ''' folder path. If either file is missing, ReadAllText throws.
     ''' </summary>
     Public Sub SW1Changed(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        ' Mono raises a watcher's events on parallel threads; like Windows, they are handled one at a time.
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        ' While a side-2 handler has syncing2 raised, this event is dropped, so copies made into
-        ' this folder are not sent back.
-        If My.Settings.syncing2 < 1 Then
-            My.Settings.syncing1 = My.Settings.syncing1 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-            ' Copies the whole side-1 tree over side 2, overwriting files with the same name.
-            ' Items that exist only on side 2 are left in place.
-            My.Computer.FileSystem.CopyDirectory(path1, path2, True)
-            ' Keeps syncing1 raised for five seconds after the copy, so side-2 events in that
-            ' window are skipped.
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing1 = My.Settings.syncing1 - 1
+            ' While a side-2 handler has syncing2 raised, this event is dropped, so copies made into
+            ' this folder are not sent back.
+            If My.Settings.syncing2 < 1 Then
+                My.Settings.syncing1 = My.Settings.syncing1 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                ' Copies the whole side-1 tree over side 2, overwriting files with the same name.
+                ' Items that exist only on side 2 are left in place.
+                My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+                ' Keeps syncing1 raised for five seconds after the copy, so side-2 events in that
+                ' window are skipped.
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing1 = My.Settings.syncing1 - 1
 
-        End If
+            End If
 
+        End SyncLock
     End Sub
 
 
@@ -66,40 +69,43 @@ Module FSW
     ''' removed.
     ''' </summary>
     Public Sub SW1Deleted(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing2 < 1 Then
-            My.Settings.syncing1 = My.Settings.syncing1 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If My.Settings.syncing2 < 1 Then
+                My.Settings.syncing1 = My.Settings.syncing1 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-            ' The deleted item no longer exists, so its paired copy is checked both as a file and
-            ' as a folder.
-            Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.Name)
+                ' The deleted item no longer exists, so its paired copy is checked both as a file and
+                ' as a folder.
+                Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.Name)
 
-            If isfile Then
+                If isfile Then
 
-                ' Skips the recycle bin. A dialog appears only if the delete fails.
-                My.Computer.FileSystem.DeleteFile(path2 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    ' Skips the recycle bin. A dialog appears only if the delete fails. Called on FileIO.FileSystem
+                    ' because Mono's My.Computer.FileSystem.DeleteFile deletes a folder of that name instead.
+                    FileIO.FileSystem.DeleteFile(path2 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+
+                End If
+
+                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.Name)
+
+                If isdirectory Then
+
+                    ' True also removes everything inside the folder.
+                    IO.Directory.Delete(path2 + "\" + e.Name, True)
+
+                End If
+
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing1 = My.Settings.syncing1 - 1
 
             End If
 
-            Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.Name)
-
-            If isdirectory Then
-
-                ' True also removes everything inside the folder.
-                IO.Directory.Delete(path2 + "\" + e.Name, True)
-
-            End If
-
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing1 = My.Settings.syncing1 - 1
-
-        End If
-
+        End SyncLock
     End Sub
 
 
@@ -108,56 +114,60 @@ Module FSW
     ''' because subfolders are not watched.
     ''' </summary>
     Public Sub SW1Renamed(ByVal source As System.Object, ByVal e As RenamedEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing2 < 1 Then
-            My.Settings.syncing1 = My.Settings.syncing1 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If My.Settings.syncing2 < 1 Then
+                My.Settings.syncing1 = My.Settings.syncing1 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-            Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.OldName)
+                Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.OldName)
 
-            If isfile Then
+                If isfile Then
 
-                My.Computer.FileSystem.RenameFile(path2 + "\" + e.OldName, e.Name)
+                    My.Computer.FileSystem.RenameFile(path2 + "\" + e.OldName, e.Name)
+
+                End If
+
+                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.OldName)
+
+                If isdirectory Then
+
+                    My.Computer.FileSystem.RenameDirectory((path2 + "\" + e.OldName), e.Name)
+
+                End If
+
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing1 = My.Settings.syncing1 - 1
 
             End If
 
-            Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.OldName)
-
-            If isdirectory Then
-
-                My.Computer.FileSystem.RenameDirectory((path2 + "\" + e.OldName), e.Name)
-
-            End If
-
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing1 = My.Settings.syncing1 - 1
-
-        End If
-
+        End SyncLock
     End Sub
 
     ''' <summary>
     ''' A creation is handled like a change, by copying the whole tree.
     ''' </summary>
     Public Sub SW1Created(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing2 < 1 Then
-            My.Settings.syncing1 = My.Settings.syncing1 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-            My.Computer.FileSystem.CopyDirectory(path1, path2, True)
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing1 = My.Settings.syncing1 - 1
+            If My.Settings.syncing2 < 1 Then
+                My.Settings.syncing1 = My.Settings.syncing1 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing1 = My.Settings.syncing1 - 1
 
-        End If
+            End If
 
+        End SyncLock
     End Sub
 
 
@@ -191,110 +201,118 @@ Module FSW
     ''' syncing2.
     ''' </summary>
     Public Sub SW2Changed(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        ' Both sides read the same pair of .syncit files, so path1 is always side 1 no matter
-        ' which side raised the event.
-        If My.Settings.syncing1 < 1 Then
-            My.Settings.syncing2 = My.Settings.syncing2 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-            My.Computer.FileSystem.CopyDirectory(path2, path1, True)
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing2 = My.Settings.syncing2 - 1
+            ' Both sides read the same pair of .syncit files, so path1 is always side 1 no matter
+            ' which side raised the event.
+            If My.Settings.syncing1 < 1 Then
+                My.Settings.syncing2 = My.Settings.syncing2 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing2 = My.Settings.syncing2 - 1
 
-        End If
+            End If
 
 
+        End SyncLock
     End Sub
 
 
     Public Sub SW2Deleted(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing1 < 1 Then
-            My.Settings.syncing2 = My.Settings.syncing2 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If My.Settings.syncing1 < 1 Then
+                My.Settings.syncing2 = My.Settings.syncing2 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-            Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.Name)
+                Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.Name)
 
-            If isfile Then
+                If isfile Then
 
-                My.Computer.FileSystem.DeleteFile(path1 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    FileIO.FileSystem.DeleteFile(path1 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+
+                End If
+
+                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.Name)
+
+                If isdirectory Then
+
+                    IO.Directory.Delete(path1 + "\" + e.Name, True)
+
+                End If
+
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing2 = My.Settings.syncing2 - 1
 
             End If
 
-            Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.Name)
-
-            If isdirectory Then
-
-                IO.Directory.Delete(path1 + "\" + e.Name, True)
-
-            End If
-
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing2 = My.Settings.syncing2 - 1
-
-        End If
-
+        End SyncLock
     End Sub
 
 
     Public Sub SW2Renamed(ByVal source As System.Object, ByVal e As RenamedEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing1 < 1 Then
-            My.Settings.syncing2 = My.Settings.syncing2 + 1
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If My.Settings.syncing1 < 1 Then
+                My.Settings.syncing2 = My.Settings.syncing2 + 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-            Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.OldName)
+                Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.OldName)
 
-            If isfile Then
+                If isfile Then
 
-                My.Computer.FileSystem.RenameFile(path1 + "\" + e.OldName, e.Name)
+                    My.Computer.FileSystem.RenameFile(path1 + "\" + e.OldName, e.Name)
+
+                End If
+
+                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.OldName)
+
+                If isdirectory Then
+
+                    My.Computer.FileSystem.RenameDirectory((path1 + "\" + e.OldName), e.Name)
+
+                End If
+
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing2 = My.Settings.syncing2 - 1
 
             End If
 
-            Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.OldName)
-
-            If isdirectory Then
-
-                My.Computer.FileSystem.RenameDirectory((path1 + "\" + e.OldName), e.Name)
-
-            End If
-
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing2 = My.Settings.syncing2 - 1
-
-        End If
-
+        End SyncLock
     End Sub
 
 
     Public Sub SW2Created(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
+        SyncLock source
 
-        Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\"))
-        Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\"))
+            Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
+            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-        If My.Settings.syncing1 < 1 Then
-            My.Settings.syncing2 = My.Settings.syncing2 + 1
+            If My.Settings.syncing1 < 1 Then
+                My.Settings.syncing2 = My.Settings.syncing2 + 1
 
-            Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-            Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-            My.Computer.FileSystem.CopyDirectory(path2, path1, True)
-            Threading.Thread.Sleep(5000)
-            My.Settings.syncing2 = My.Settings.syncing2 - 1
+                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+                Threading.Thread.Sleep(5000)
+                My.Settings.syncing2 = My.Settings.syncing2 - 1
 
-        End If
+            End If
 
+        End SyncLock
     End Sub
 
 

@@ -1,0 +1,86 @@
+Public Class FilePairTests
+
+    ''' <summary>
+    ''' Fills the files tab; the name typed into TxtFile1 is mirrored into TxtFile2.
+    ''' </summary>
+    Private Shared Sub Fill(ByVal id As String, ByVal dir1 As String, ByVal dir2 As String, ByVal name As String)
+        Main.TabControl1.SelectedTab = Main.TabPage2
+        Main.TxtFileId.Text = id
+        Main.TxtFilePath1.Text = dir1
+        Main.TxtFilePath2.Text = dir2
+        Main.TxtFile1.Text = name
+    End Sub
+
+    Private Shared Function Adding(ByVal id As String, ByVal dir1 As String, ByVal dir2 As String, ByVal name As String) As Action
+        Return Sub()
+                   Fill(id, dir1, dir2, name)
+                   Main.BtnAddFile.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Sub AddPair(ByVal id As String, ByVal dir1 As String, ByVal dir2 As String, ByVal name As String)
+        Ui(Adding(id, dir1, dir2, name))
+    End Sub
+
+    <Fact>
+    Public Sub AddingAPairCopiesTheFileWritesTheMarkersAndListsIt()
+        Dim dir1 = Folder("fadd1")
+        Dim dir2 = Folder("fadd2")
+        File.WriteAllText(Path.Combine(dir1, "a.txt"), "text")
+        AddPair("fadd", dir1, dir2, "a.txt")
+        Assert.Equal("text", File.ReadAllText(Path.Combine(dir2, "a.txt")))
+        For Each side In {dir1, dir2}
+            Assert.Equal(dir1 & "\a.txt", File.ReadAllText(Path.Combine(side, "a.txt-sync1.syncit")))
+            Assert.Equal(dir2 & "\a.txt", File.ReadAllText(Path.Combine(side, "a.txt-sync2.syncit")))
+        Next
+        Assert.Contains("fadd|" & dir1 & "|a.txt|" & dir2 & "|a.txt", Rows(Main.LocalFileListView))
+        Assert.Equal({"", "", "", "", ""}, Ui(Function() {Main.TxtFileId.Text, Main.TxtFilePath1.Text, Main.TxtFilePath2.Text, Main.TxtFile1.Text, Main.TxtFile2.Text}))
+    End Sub
+
+    <Fact>
+    Public Sub ABlankFieldAnIdInUseOrNoFileAddsNothingAndASecondSideFileIsCopiedBack()
+        Dim before = Rows(Main.LocalFileListView).Length
+        Dim dir1 = Folder("fbad1")
+        Dim dir2 = Folder("fbad2")
+        Assert.Equal("There can't be blank spaces", Message(Adding("fbad", dir1, "", "b.txt")))
+        Assert.Equal("That ID is already in use." & vbNewLine & "Please select another one.", Message(Adding("SeedFile", dir1, dir2, "b.txt")))
+        Assert.Equal("At least one of the files MUST exist", Message(Adding("fbad", dir1, dir2, "b.txt")))
+        Assert.Equal(before, Rows(Main.LocalFileListView).Length)
+        Assert.Empty(Directory.GetFiles(dir1))
+
+        File.WriteAllText(Path.Combine(dir2, "b.txt"), "second")
+        AddPair("fbad", dir1, dir2, "b.txt")
+        Assert.Equal("second", File.ReadAllText(Path.Combine(dir1, "b.txt")))
+        Assert.Equal(before + 1, Rows(Main.LocalFileListView).Length)
+    End Sub
+
+    <Fact>
+    Public Sub RemovingAPairDeletesOnlyThatRow()
+        For Each id In {"fkeep", "fdrop"}
+            File.WriteAllText(Path.Combine(Folder(id & "1"), "c.txt"), id)
+            AddPair(id, Folder(id & "1"), Folder(id & "2"), "c.txt")
+        Next
+        ClickRow(Main.LocalFileListView, "fdrop")
+        Ui(AddressOf Main.BtnDelFile.PerformClick)
+        Dim ids = Rows(Main.LocalFileListView).Select(Function(row) row.Split("|"c)(0))
+        Assert.DoesNotContain("fdrop", ids)
+        Assert.Contains("fkeep", ids)
+        Assert.False(Ui(Function() Main.BtnDelFile.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub FilePairSyncsBothWays()
+        Dim file1 = Path.Combine(Folder("fsync1"), "d.txt")
+        Dim file2 = Path.Combine(Folder("fsync2"), "d.txt")
+        File.WriteAllText(file1, "start")
+        AddPair("fsync", Path.GetDirectoryName(file1), Path.GetDirectoryName(file2), "d.txt")
+        Quiet()
+
+        File.AppendAllText(file1, " one")
+        WaitFor(Function() File.ReadAllText(file2) = "start one")
+        Quiet()
+
+        File.AppendAllText(file2, " two")
+        WaitFor(Function() File.ReadAllText(file1) = "start one two")
+    End Sub
+End Class
