@@ -30,26 +30,23 @@ Module FFSW
     ''' other side's handler skips the change its copy causes.
     ''' </summary>
     Sub FSW1Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
-        ' Mono raises a watcher's events on parallel threads; like Windows, they are handled one at a time.
-        SyncLock source
-            Dim dir As String = e.FullPath
+        Dim dir As String = e.FullPath
 
-            If My.Settings.fsyncing2 < 1 Then
-                My.Settings.fsyncing1 += 1
-                Dim sync1 As String, sync2 As String
-                ' A missing marker beside the changed file throws here.
-                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-                ' The marker text must contain a backslash, or Remove(-1) throws.
-                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
-                My.Computer.FileSystem.CopyFile(file1, file2, True)
-                ' Keeping fsyncing1 raised for 5 seconds covers the Changed events this copy raises on
-                ' side 2, which would otherwise copy straight back.
-                System.Threading.Thread.Sleep(5000)
-                My.Settings.fsyncing1 -= 1
-            End If
-        End SyncLock
+        If My.Settings.fsyncing2 < 1 Then
+            My.Settings.fsyncing1 += 1
+            Dim sync1 As String, sync2 As String
+            ' A missing marker beside the changed file throws here.
+            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+            ' The marker text must contain a backslash, or Remove(-1) throws.
+            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+            My.Computer.FileSystem.CopyFile(file1, file2, True)
+            ' Keeping fsyncing1 raised for 5 seconds covers the Changed events this copy raises on
+            ' side 2, which would otherwise copy straight back.
+            System.Threading.Thread.Sleep(5000)
+            My.Settings.fsyncing1 -= 1
+        End If
     End Sub
     Sub FileSysWatchers2xCreation()
         Dim count As Integer, fsw(Form_Main.FilePath2Listbox.Items.Count) As IO.FileSystemWatcher
@@ -70,22 +67,20 @@ Module FFSW
     End Sub
 
     Sub FSW2Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
-        SyncLock source
-            Dim dir As String = e.FullPath
+        Dim dir As String = e.FullPath
 
-            If My.Settings.fsyncing1 < 1 Then
-                My.Settings.fsyncing2 += 1
-                Dim sync1 As String, sync2 As String
-                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
-                ' Copies side 2 over side 1, the reverse of FSW1Changed.
-                My.Computer.FileSystem.CopyFile(file2, file1, True)
-                System.Threading.Thread.Sleep(5000)
-                My.Settings.fsyncing2 -= 1
-            End If
-        End SyncLock
+        If My.Settings.fsyncing1 < 1 Then
+            My.Settings.fsyncing2 += 1
+            Dim sync1 As String, sync2 As String
+            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+            ' Copies side 2 over side 1, the reverse of FSW1Changed.
+            My.Computer.FileSystem.CopyFile(file2, file1, True)
+            System.Threading.Thread.Sleep(5000)
+            My.Settings.fsyncing2 -= 1
+        End If
     End Sub
 
 End Module
