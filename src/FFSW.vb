@@ -1,7 +1,14 @@
 Module FFSW
 
+    ' The watchers that the last run of each creation sub made; the next run stops them first.
+    Private fsw1 As IO.FileSystemWatcher() = {}
+    Private fsw2 As IO.FileSystemWatcher() = {}
+
     ' Below you will find the sub routine that will watch files for activity
     Sub FileSysWatchers1xCreation()
+        For Each old In fsw1
+            If old IsNot Nothing Then old.Dispose()
+        Next
         ' VB array bounds are inclusive, so the array has Count + 1 slots and the last stays
         ' empty.
         Dim count As Integer, fsw(Form_Main.FilePath1Listbox.Items.Count) As IO.FileSystemWatcher
@@ -23,6 +30,7 @@ Module FFSW
             fsw(count).NotifyFilter = IO.NotifyFilters.LastWrite
             AddHandler fsw(count).Changed, AddressOf FSW1Changed
         Next
+        fsw1 = fsw
     End Sub
 
     ''' <summary>
@@ -49,6 +57,9 @@ Module FFSW
         End If
     End Sub
     Sub FileSysWatchers2xCreation()
+        For Each old In fsw2
+            If old IsNot Nothing Then old.Dispose()
+        Next
         Dim count As Integer, fsw(Form_Main.FilePath2Listbox.Items.Count) As IO.FileSystemWatcher
 
         For count = 0 To Form_Main.FilePath2Listbox.Items.Count - 1
@@ -64,6 +75,7 @@ Module FFSW
             fsw(count).NotifyFilter = IO.NotifyFilters.LastWrite
             AddHandler fsw(count).Changed, AddressOf FSW2Changed
         Next
+        fsw2 = fsw
     End Sub
 
     Sub FSW2Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)

@@ -2,6 +2,9 @@ Imports System.IO
 
 Module FSW
 
+    ' The watchers that the last run of each creation sub made; the next run stops them first.
+    Private watchers1 As FileSystemWatcher() = {}
+    Private watchers2 As FileSystemWatcher() = {}
 
     ''' <summary>
     ''' Creates one watcher for each folder in Path1Listbox. Only items directly inside each folder
@@ -10,6 +13,9 @@ Module FSW
     ''' </summary>
     Public Sub SysWatchers1xCreation()
 
+        For Each old In watchers1
+            If old IsNot Nothing Then old.Dispose()
+        Next
         Dim watchers(Form_Main.Path1Listbox.Items.Count) As FileSystemWatcher
         Dim i As Integer
         For i = 0 To Form_Main.Path1Listbox.Items.Count - 1
@@ -28,6 +34,7 @@ Module FSW
             AddHandler watchers(i).Created, AddressOf SW1Created
 
         Next
+        watchers1 = watchers
 
     End Sub
 
@@ -176,6 +183,9 @@ Module FSW
     ''' </summary>
     Public Sub SysWatchers2xCreation()
 
+        For Each old In watchers2
+            If old IsNot Nothing Then old.Dispose()
+        Next
         Dim watchers(Form_Main.Path2Listbox.Items.Count) As FileSystemWatcher
         Dim i As Integer
         For i = 0 To Form_Main.Path2Listbox.Items.Count - 1
@@ -192,6 +202,7 @@ Module FSW
             AddHandler watchers(i).Created, AddressOf SW2Created
 
         Next
+        watchers2 = watchers
 
     End Sub
 

@@ -74,13 +74,21 @@ Public Class FilePairTests
         Dim file2 = Path.Combine(Folder("fsync2"), "d.txt")
         File.WriteAllText(file1, "start")
         AddPair("fsync", Path.GetDirectoryName(file1), Path.GetDirectoryName(file2), "d.txt")
+        ' A second pair added after it must not make the first pair's events run twice.
+        File.WriteAllText(Path.Combine(Folder("fsync1"), "e.txt"), "next")
+        AddPair("fsyncnext", Path.GetDirectoryName(file1), Path.GetDirectoryName(file2), "e.txt")
         Quiet()
 
-        File.AppendAllText(file1, " one")
-        WaitFor(Function() File.ReadAllText(file2) = "start one")
-        Quiet()
-
-        File.AppendAllText(file2, " two")
-        WaitFor(Function() File.ReadAllText(file1) = "start one two")
+        Dim text = "start"
+        For round = 1 To 3
+            text &= " two"
+            File.AppendAllText(file2, " two")
+            WaitFor(Function() File.ReadAllText(file1) = text)
+            Quiet()
+            text &= " one"
+            File.AppendAllText(file1, " one")
+            WaitFor(Function() File.ReadAllText(file2) = text)
+            Quiet()
+        Next
     End Sub
 End Class

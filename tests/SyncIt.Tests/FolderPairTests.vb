@@ -85,7 +85,19 @@ Public Class FolderPairTests
         Dim dir1 = Folder("sync1")
         Dim dir2 = Folder("sync2")
         AddPair("sync", dir1, dir2)
+        ' A second pair added after it must not make the first pair's events run twice.
+        AddPair("syncnext", Folder("syncnext1"), Folder("syncnext2"))
         Quiet()
+
+        For round = 1 To 3
+            Dim name = round & ".txt"
+            File.WriteAllText(Path.Combine(dir2, "2-" & name), "two")
+            WaitFor(Function() File.Exists(Path.Combine(dir1, "2-" & name)))
+            Quiet()
+            File.WriteAllText(Path.Combine(dir1, "1-" & name), "one")
+            WaitFor(Function() File.Exists(Path.Combine(dir2, "1-" & name)))
+            Quiet()
+        Next
 
         File.WriteAllText(Path.Combine(dir1, "made.txt"), "one")
         Directory.CreateDirectory(Path.Combine(dir1, "sub"))
