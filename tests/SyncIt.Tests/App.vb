@@ -32,6 +32,8 @@ Module App
         ui.IsBackground = True
         ui.Start()
         Started = WaitFor(Function() OpenForm(Function(f) TypeOf f Is Form_Main AndAlso f.Visible))
+        ' The form reads as visible before its Load has filled the lists; the file list is filled last.
+        WaitFor(Function() Rows(Started.LocalFileListView).Length > 0)
     End Sub
 
     Public Function Folder(ByVal name As String) As String
@@ -83,6 +85,7 @@ Module App
         Dim box = Opens(click, Function(f) f.GetType().Name = "MessageBoxForm")
         Dim text = Ui(Function() box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
         Ui(Sub() box.Close())
+        WaitFor(Function() Not Ui(Function() box.Visible))
         Return CStr(text)
     End Function
 

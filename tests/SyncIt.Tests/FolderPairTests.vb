@@ -31,6 +31,8 @@ Public Class FolderPairTests
                End Sub)
             Dim dialog = Opens(AddressOf pick.Item2.PerformClick, Function(f) f.Text = "Browse For Folder")
             Ui(Sub() dialog.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick())
+            ' The box is filled once ShowDialog has returned, after the dialog's own loop has ended.
+            WaitFor(Function() Ui(Function() pick.Item4.Text <> ""))
             Assert.Equal(chosen, Ui(Function() pick.Item4.Text))
         Next
     End Sub
