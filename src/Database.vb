@@ -110,6 +110,9 @@ Module Database
             Item.SubItems.Add(rd("path2").ToString)
             Form_Main.LocalDirListView.Items.Add(Item)
         End While
+
+        'Close reader command
+        rd.Close()
     End Sub
     ''' <summary>
     ''' The insert names no columns, so localfolder must have exactly three columns in the order id,
@@ -250,6 +253,9 @@ Module Database
             Item.SubItems.Add(rd("file2").ToString)
             Form_Main.LocalFileListView.Items.Add(Item)
         End While
+
+        'Close reader command
+        rd.Close()
     End Sub
     ''' <summary>
     ''' The watcher routines run last, after every list has been refilled.

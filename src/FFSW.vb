@@ -40,20 +40,23 @@ Module FFSW
     Sub FSW1Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
         Dim dir As String = e.FullPath
 
-        If My.Settings.fsyncing2 < 1 Then
-            My.Settings.fsyncing1 += 1
+        If Raise("fsyncing1", "fsyncing2") Then
             Dim sync1 As String, sync2 As String
-            ' A missing marker beside the changed file throws here.
-            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-            ' The marker text must contain a backslash, or Remove(-1) throws.
-            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
-            My.Computer.FileSystem.CopyFile(file1, file2, True)
+            Try
+                ' A missing marker beside the changed file throws here.
+                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+                ' The marker text must contain a backslash, or Remove(-1) throws.
+                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+                My.Computer.FileSystem.CopyFile(file1, file2, True)
+            Catch ex As IO.IOException
+                ' That, or a file still held open, ends this sync; fsyncing1 still drops below.
+            End Try
             ' Keeping fsyncing1 raised for 5 seconds covers the Changed events this copy raises on
             ' side 2, which would otherwise copy straight back.
             System.Threading.Thread.Sleep(5000)
-            My.Settings.fsyncing1 -= 1
+            Lower("fsyncing1")
         End If
     End Sub
     Sub FileSysWatchers2xCreation()
@@ -81,17 +84,19 @@ Module FFSW
     Sub FSW2Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
         Dim dir As String = e.FullPath
 
-        If My.Settings.fsyncing1 < 1 Then
-            My.Settings.fsyncing2 += 1
+        If Raise("fsyncing2", "fsyncing1") Then
             Dim sync1 As String, sync2 As String
-            Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-            sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-            Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-            sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
-            ' Copies side 2 over side 1, the reverse of FSW1Changed.
-            My.Computer.FileSystem.CopyFile(file2, file1, True)
+            Try
+                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
+                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
+                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
+                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+                ' Copies side 2 over side 1, the reverse of FSW1Changed.
+                My.Computer.FileSystem.CopyFile(file2, file1, True)
+            Catch ex As IO.IOException
+            End Try
             System.Threading.Thread.Sleep(5000)
-            My.Settings.fsyncing2 -= 1
+            Lower("fsyncing2")
         End If
     End Sub
 

@@ -6,6 +6,30 @@ Module FSW
     Private watchers1 As FileSystemWatcher() = {}
     Private watchers2 As FileSystemWatcher() = {}
 
+    ' Guards the syncing counters of both modules, so that no two handlers both see the other
+    ' side's counter down, and no raise or drop is lost.
+    Private ReadOnly counters As New Object
+
+    ''' <summary>
+    ''' Raises the counter setting by one if the other side's counter is below one, as one step, and
+    ''' says whether it did.
+    ''' </summary>
+    Friend Function Raise(ByVal counter As String, ByVal other As String) As Boolean
+        SyncLock counters
+            If My.Settings(other) < 1 Then
+                My.Settings(counter) += 1
+                Return True
+            End If
+        End SyncLock
+        Return False
+    End Function
+
+    Friend Sub Lower(ByVal counter As String)
+        SyncLock counters
+            My.Settings(counter) -= 1
+        End SyncLock
+    End Sub
+
     ''' <summary>
     ''' Creates one watcher for each folder in Path1Listbox. Only items directly inside each folder
     ''' raise events, since subfolders are not watched. Handlers run on worker threads, not the UI
@@ -42,7 +66,7 @@ Module FSW
     ''' <summary>
     ''' rootsync is the folder that holds the item, for example "C:\A\doc.txt" gives "C:\A". That
     ''' folder must contain sync1.syncit and sync2.syncit, whose text is the side-1 and side-2
-    ''' folder path. If either file is missing, ReadAllText throws.
+    ''' folder path. If either file is missing, ReadAllText throws and the event is not synced.
     ''' </summary>
     Public Sub SW1Changed(ByVal source As System.Object, ByVal e As FileSystemEventArgs)
         ' Mono raises a watcher's events on parallel threads; like Windows, they are handled one at a time.
@@ -53,17 +77,21 @@ Module FSW
 
             ' While a side-2 handler has syncing2 raised, this event is dropped, so copies made into
             ' this folder are not sent back.
-            If My.Settings.syncing2 < 1 Then
-                My.Settings.syncing1 = My.Settings.syncing1 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-                ' Copies the whole side-1 tree over side 2, overwriting files with the same name.
-                ' Items that exist only on side 2 are left in place.
-                My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+            If Raise("syncing1", "syncing2") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                    ' Copies the whole side-1 tree over side 2, overwriting files with the same name.
+                    ' Items that exist only on side 2 are left in place.
+                    My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+                Catch ex As IOException
+                    ' A missing marker, or a file that its program still holds open, ends this
+                    ' sync; the next event tries again, and the counter still drops below.
+                End Try
                 ' Keeps syncing1 raised for five seconds after the copy, so side-2 events in that
                 ' window are skipped.
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing1 = My.Settings.syncing1 - 1
+                Lower("syncing1")
 
             End If
 
@@ -81,34 +109,35 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing2 < 1 Then
-                My.Settings.syncing1 = My.Settings.syncing1 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If Raise("syncing1", "syncing2") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-                ' The deleted item no longer exists, so its paired copy is checked both as a file and
-                ' as a folder.
-                Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.Name)
+                    ' The deleted item no longer exists, so its paired copy is checked both as a file and
+                    ' as a folder.
+                    Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.Name)
 
-                If isfile Then
+                    If isfile Then
 
-                    ' Skips the recycle bin. A dialog appears only if the delete fails. Called on FileIO.FileSystem
-                    ' because Mono's My.Computer.FileSystem.DeleteFile deletes a folder of that name instead.
-                    FileIO.FileSystem.DeleteFile(path2 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        ' Skips the recycle bin. A dialog appears only if the delete fails. Called on FileIO.FileSystem
+                        ' because Mono's My.Computer.FileSystem.DeleteFile deletes a folder of that name instead.
+                        FileIO.FileSystem.DeleteFile(path2 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
-                End If
+                    End If
 
-                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.Name)
+                    Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.Name)
 
-                If isdirectory Then
+                    If isdirectory Then
 
-                    ' True also removes everything inside the folder.
-                    IO.Directory.Delete(path2 + "\" + e.Name, True)
+                        ' True also removes everything inside the folder.
+                        IO.Directory.Delete(path2 + "\" + e.Name, True)
 
-                End If
-
+                    End If
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing1 = My.Settings.syncing1 - 1
+                Lower("syncing1")
 
             End If
 
@@ -126,29 +155,30 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing2 < 1 Then
-                My.Settings.syncing1 = My.Settings.syncing1 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If Raise("syncing1", "syncing2") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-                Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.OldName)
+                    Dim isfile = My.Computer.FileSystem.FileExists(path2 + "\" + e.OldName)
 
-                If isfile Then
+                    If isfile Then
 
-                    My.Computer.FileSystem.RenameFile(path2 + "\" + e.OldName, e.Name)
+                        My.Computer.FileSystem.RenameFile(path2 + "\" + e.OldName, e.Name)
 
-                End If
+                    End If
 
-                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.OldName)
+                    Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path2 + "\" + e.OldName)
 
-                If isdirectory Then
+                    If isdirectory Then
 
-                    My.Computer.FileSystem.RenameDirectory((path2 + "\" + e.OldName), e.Name)
+                        My.Computer.FileSystem.RenameDirectory((path2 + "\" + e.OldName), e.Name)
 
-                End If
-
+                    End If
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing1 = My.Settings.syncing1 - 1
+                Lower("syncing1")
 
             End If
 
@@ -164,13 +194,15 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing2 < 1 Then
-                My.Settings.syncing1 = My.Settings.syncing1 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-                My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+            If Raise("syncing1", "syncing2") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                    My.Computer.FileSystem.CopyDirectory(path1, path2, True)
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing1 = My.Settings.syncing1 - 1
+                Lower("syncing1")
 
             End If
 
@@ -219,13 +251,15 @@ Module FSW
 
             ' Both sides read the same pair of .syncit files, so path1 is always side 1 no matter
             ' which side raised the event.
-            If My.Settings.syncing1 < 1 Then
-                My.Settings.syncing2 = My.Settings.syncing2 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-                My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+            If Raise("syncing2", "syncing1") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                    My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing2 = My.Settings.syncing2 - 1
+                Lower("syncing2")
 
             End If
 
@@ -240,29 +274,30 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing1 < 1 Then
-                My.Settings.syncing2 = My.Settings.syncing2 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If Raise("syncing2", "syncing1") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-                Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.Name)
+                    Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.Name)
 
-                If isfile Then
+                    If isfile Then
 
-                    FileIO.FileSystem.DeleteFile(path1 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        FileIO.FileSystem.DeleteFile(path1 + "\" + e.Name, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
-                End If
+                    End If
 
-                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.Name)
+                    Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.Name)
 
-                If isdirectory Then
+                    If isdirectory Then
 
-                    IO.Directory.Delete(path1 + "\" + e.Name, True)
+                        IO.Directory.Delete(path1 + "\" + e.Name, True)
 
-                End If
-
+                    End If
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing2 = My.Settings.syncing2 - 1
+                Lower("syncing2")
 
             End If
 
@@ -276,29 +311,30 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing1 < 1 Then
-                My.Settings.syncing2 = My.Settings.syncing2 + 1
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+            If Raise("syncing2", "syncing1") Then
+                Try
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
 
-                Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.OldName)
+                    Dim isfile = My.Computer.FileSystem.FileExists(path1 + "\" + e.OldName)
 
-                If isfile Then
+                    If isfile Then
 
-                    My.Computer.FileSystem.RenameFile(path1 + "\" + e.OldName, e.Name)
+                        My.Computer.FileSystem.RenameFile(path1 + "\" + e.OldName, e.Name)
 
-                End If
+                    End If
 
-                Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.OldName)
+                    Dim isdirectory = My.Computer.FileSystem.DirectoryExists(path1 + "\" + e.OldName)
 
-                If isdirectory Then
+                    If isdirectory Then
 
-                    My.Computer.FileSystem.RenameDirectory((path1 + "\" + e.OldName), e.Name)
+                        My.Computer.FileSystem.RenameDirectory((path1 + "\" + e.OldName), e.Name)
 
-                End If
-
+                    End If
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing2 = My.Settings.syncing2 - 1
+                Lower("syncing2")
 
             End If
 
@@ -312,14 +348,16 @@ Module FSW
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
             Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
-            If My.Settings.syncing1 < 1 Then
-                My.Settings.syncing2 = My.Settings.syncing2 + 1
+            If Raise("syncing2", "syncing1") Then
+                Try
 
-                Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
-                Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
-                My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+                    Dim path1 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync1.syncit")
+                    Dim path2 = My.Computer.FileSystem.ReadAllText(rootsync + "\" + "sync2.syncit")
+                    My.Computer.FileSystem.CopyDirectory(path2, path1, True)
+                Catch ex As IOException
+                End Try
                 Threading.Thread.Sleep(5000)
-                My.Settings.syncing2 = My.Settings.syncing2 - 1
+                Lower("syncing2")
 
             End If
 

@@ -136,12 +136,13 @@ Public Class Form_Main
                 ' in "\", which FileExists reports as missing.
                 file1 = My.Computer.FileSystem.FileExists(TxtFilePath1.Text & "\" & TxtFile1.Text)
                 file2 = My.Computer.FileSystem.FileExists(TxtFilePath2.Text & "\" & TxtFile2.Text)
-                ' The file is copied only toward a side that lacks it; this CopyFile overload does
-                ' not overwrite and raises an error if the destination exists.
-                If file1 = True Then
+                ' The file is copied only toward a side that lacks it, and not at all when both have
+                ' it; this CopyFile overload does not overwrite and raises an error if the destination
+                ' exists.
+                If file1 = True And file2 = False Then
                     My.Computer.FileSystem.CopyFile(TxtFilePath1.Text & "\" & TxtFile1.Text, TxtFilePath2.Text & "\" & TxtFile2.Text)
                 Else
-                    If file2 = True Then
+                    If file2 = True And file1 = False Then
                         My.Computer.FileSystem.CopyFile(TxtFilePath2.Text & "\" & TxtFile2.Text, TxtFilePath1.Text & "\" & TxtFile1.Text)
                     End If
                 End If
@@ -234,6 +235,7 @@ Public Class Form_Main
 
     Private Sub NotifyIconSI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotifyIconSI.Click
         Me.Show()
+        Me.WindowState = FormWindowState.Normal
         NotifyIconSI.Visible = False
     End Sub
 

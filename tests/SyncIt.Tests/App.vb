@@ -40,13 +40,22 @@ Module App
         Return Directory.CreateDirectory(Path.Combine(Root, name)).FullName
     End Function
 
+    ''' <summary>
+    ''' Tests and program share one process, where Mono holds to file sharing: a read just as the
+    ''' program copies that file fails on one side. So each look comes after a pause, as the copies
+    ''' that a write starts are done by then, and a failed read counts as not yet.
+    ''' </summary>
     Public Function WaitFor(Of T)(ByVal value As Func(Of T), Optional ByVal seconds As Integer = 60) As T
         Dim limit = Date.Now.AddSeconds(seconds)
         Do
-            Dim result = value()
+            Thread.Sleep(200)
+            Dim result As T = Nothing
+            Try
+                result = value()
+            Catch ex As IOException
+            End Try
             If result IsNot Nothing AndAlso Not result.Equals(False) Then Return result
             If Date.Now > limit Then Throw New TimeoutException()
-            Thread.Sleep(200)
         Loop
     End Function
 

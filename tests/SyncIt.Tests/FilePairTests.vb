@@ -35,6 +35,13 @@ Public Class FilePairTests
         Next
         Assert.Contains("fadd|" & dir1 & "|a.txt|" & dir2 & "|a.txt", Rows(Main.LocalFileListView))
         Assert.Equal({"", "", "", "", ""}, Ui(Function() {Main.TxtFileId.Text, Main.TxtFilePath1.Text, Main.TxtFilePath2.Text, Main.TxtFile1.Text, Main.TxtFile2.Text}))
+
+        ' With the file on both sides, neither is copied over the other and the pair is still stored.
+        File.WriteAllText(Path.Combine(dir1, "both.txt"), "one")
+        File.WriteAllText(Path.Combine(dir2, "both.txt"), "two")
+        AddPair("faddboth", dir1, dir2, "both.txt")
+        Assert.Equal({"one", "two"}, {File.ReadAllText(Path.Combine(dir1, "both.txt")), File.ReadAllText(Path.Combine(dir2, "both.txt"))})
+        Assert.Contains("faddboth|" & dir1 & "|both.txt|" & dir2 & "|both.txt", Rows(Main.LocalFileListView))
     End Sub
 
     <Fact>
@@ -88,6 +95,20 @@ Public Class FilePairTests
             text &= " one"
             File.AppendAllText(file1, " one")
             WaitFor(Function() File.ReadAllText(file2) = text)
+            Quiet()
+        Next
+
+        ' A write that can't be copied yet, as its program still holds the file, must not stop
+        ' the other side from syncing afterwards.
+        For Each pair In {Tuple.Create(file1, file2), Tuple.Create(file2, file1)}
+            Using held As New FileStream(pair.Item1, FileMode.Append, FileAccess.Write, FileShare.None)
+                held.WriteByte(AscW("!"c))
+                held.Flush()
+                Quiet()
+            End Using
+            Quiet()
+            File.WriteAllText(pair.Item2, "after " & pair.Item2)
+            WaitFor(Function() File.ReadAllText(pair.Item1) = "after " & pair.Item2)
             Quiet()
         Next
     End Sub

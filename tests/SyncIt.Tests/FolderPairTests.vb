@@ -120,5 +120,16 @@ Public Class FolderPairTests
 
         Directory.Delete(Path.Combine(dir2, "sub"))
         WaitFor(Function() Not Directory.Exists(Path.Combine(dir1, "sub")))
+        Quiet()
+
+        ' A file that its program still holds can't be copied, which must not stop side 2 syncing.
+        Using held As New FileStream(Path.Combine(dir1, "held.txt"), FileMode.Create, FileAccess.Write, FileShare.None)
+            held.WriteByte(AscW("!"c))
+            held.Flush()
+            Quiet()
+        End Using
+        Quiet()
+        File.WriteAllText(Path.Combine(dir2, "after.txt"), "two")
+        WaitFor(Function() File.Exists(Path.Combine(dir1, "after.txt")))
     End Sub
 End Class
