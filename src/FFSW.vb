@@ -51,7 +51,7 @@ Module FFSW
                 sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
                 My.Computer.FileSystem.CopyFile(file1, file2, True)
             Catch ex As IO.IOException
-                ' That, or a file still held open, ends this sync; fsyncing1 still drops below.
+                ' A missing marker, or a file still held open, ends this sync; fsyncing1 still drops below.
             End Try
             ' Keeping fsyncing1 raised for 5 seconds covers the Changed events this copy raises on
             ' side 2, which would otherwise copy straight back.
