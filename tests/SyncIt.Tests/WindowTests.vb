@@ -14,11 +14,16 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub MinimisingHidesTheWindowAndShowsTheTrayIcon()
+    Public Sub MinimisingHidesTheWindowInTheTrayAndAClickOnTheIconBringsItBack()
         Try
             Ui(Sub() Main.WindowState = FormWindowState.Minimized)
             Assert.True(WaitFor(Function() Ui(Function() Not Main.Visible)))
             Assert.True(Ui(Function() Main.NotifyIconSI.Visible))
+            ' Under Mono, Visible reads False once the click has brought the window back, so the
+            ' window state that brings it back is read, once X has reported it.
+            Click(Main.NotifyIconSI)
+            Assert.True(WaitFor(Function() Ui(Function() Main.WindowState = FormWindowState.Normal), 10))
+            Assert.False(Ui(Function() Main.NotifyIconSI.Visible))
         Finally
             Ui(Sub() Main.WindowState = FormWindowState.Normal)
             WaitFor(Function() Ui(Function() Main.WindowState = FormWindowState.Normal))
