@@ -27,18 +27,18 @@ Public Class Form_Main
         If Not Txtid.Text = String.Empty And Not Txtdir1.Text = String.Empty And Not Txtdir2.Text = String.Empty Then
             ' Missing folders are created here, before the ID check, so they stay created even
             ' when the ID is then rejected.
-            Dim isSource1 As Boolean = My.Computer.FileSystem.DirectoryExists(Txtdir1.Text)
-            Dim isSource2 As Boolean = My.Computer.FileSystem.DirectoryExists(Txtdir2.Text)
-            If isSource1 = False Then
+            Dim dir1Exists As Boolean = My.Computer.FileSystem.DirectoryExists(Txtdir1.Text)
+            Dim dir2Exists As Boolean = My.Computer.FileSystem.DirectoryExists(Txtdir2.Text)
+            If dir1Exists = False Then
                 My.Computer.FileSystem.CreateDirectory(Txtdir1.Text)
             End If
-            If isSource2 = False Then
+            If dir2Exists = False Then
                 My.Computer.FileSystem.CreateDirectory(Txtdir2.Text)
             End If
-            ' FindStringExact ignores case and returns -1 when no entry matches, so "Docs" and
-            ' "docs" count as the same ID.
-            Dim idlist As Integer = IDListbox.FindStringExact(Txtid.Text)
-            If idlist = -1 Then
+            ' FindStringExact ignores case and returns NoMatches when no entry matches, so "Docs"
+            ' and "docs" count as the same ID.
+            Dim idindex As Integer = IDListbox.FindStringExact(Txtid.Text)
+            If idindex = ListBox.NoMatches Then
                 CreateSyncitFiles(Txtdir1.Text, Txtdir2.Text)
                 AddDirSync(Txtid.Text, Txtdir1.Text, Txtdir2.Text)
                 ReloadDBDirRelated()
@@ -80,17 +80,17 @@ Public Class Form_Main
     Private Sub Btndeldir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btndeldir.Click
         ' A VB array bound is the top index: with 3 paths this gives 4 slots, 0 to 3, and the loop
         ' fills 0 to 2.
-        Dim very1(Path1Listbox.Items.Count) As System.IO.FileSystemWatcher
-        Dim very2(Path2Listbox.Items.Count) As System.IO.FileSystemWatcher
+        Dim watchers1(Path1Listbox.Items.Count) As System.IO.FileSystemWatcher
+        Dim watchers2(Path2Listbox.Items.Count) As System.IO.FileSystemWatcher
 
         For i = 0 To Path1Listbox.Items.Count - 1
-            very1(i) = New System.IO.FileSystemWatcher
-            very1(i).Dispose()
+            watchers1(i) = New System.IO.FileSystemWatcher
+            watchers1(i).Dispose()
         Next
 
         For i = 0 To Path2Listbox.Items.Count - 1
-            very2(i) = New System.IO.FileSystemWatcher
-            very2(i).Dispose()
+            watchers2(i) = New System.IO.FileSystemWatcher
+            watchers2(i).Dispose()
         Next
 
         ' Needs a selected row; the button is turned on by a click in the list and off again after
@@ -129,8 +129,8 @@ Public Class Form_Main
 
     Private Sub BtnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddFile.Click
         If Not TxtFileId.Text = String.Empty And Not TxtFilePath1.Text = String.Empty And Not TxtFilePath2.Text = String.Empty Then
-            Dim idlist As Integer = FileIDListbox.FindStringExact(TxtFileId.Text)
-            If idlist = -1 Then
+            Dim idindex As Integer = FileIDListbox.FindStringExact(TxtFileId.Text)
+            If idindex = ListBox.NoMatches Then
                 Dim file1, file2 As Boolean
                 ' Folder and name are joined with a backslash; an empty name gives a path ending
                 ' in "\", which FileExists reports as missing.
@@ -173,17 +173,17 @@ Public Class Form_Main
 #Region "Remove"
 
     Private Sub BtnDelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDelFile.Click
-        Dim very1(FilePath1Listbox.Items.Count) As System.IO.FileSystemWatcher
-        Dim very2(FilePath2Listbox.Items.Count) As System.IO.FileSystemWatcher
+        Dim watchers1(FilePath1Listbox.Items.Count) As System.IO.FileSystemWatcher
+        Dim watchers2(FilePath2Listbox.Items.Count) As System.IO.FileSystemWatcher
 
         For i = 0 To FilePath1Listbox.Items.Count - 1
-            very2(i) = New System.IO.FileSystemWatcher
-            very2(i).Dispose()
+            watchers2(i) = New System.IO.FileSystemWatcher
+            watchers2(i).Dispose()
         Next
 
         For i = 0 To FilePath2Listbox.Items.Count - 1
-            very2(i) = New System.IO.FileSystemWatcher
-            very2(i).Dispose()
+            watchers2(i) = New System.IO.FileSystemWatcher
+            watchers2(i).Dispose()
         Next
 
         RemoveFileSync(LocalFileListView.SelectedItems(0).Text)
