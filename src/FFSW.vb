@@ -38,17 +38,13 @@ Module FFSW
     ''' other side's handler skips the change its copy causes.
     ''' </summary>
     Sub FSW1Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
-        Dim dir As String = e.FullPath
+        Dim filepath As String = e.FullPath
 
         If Raise("fsyncing1", "fsyncing2") Then
-            Dim sync1 As String, sync2 As String
             Try
                 ' A missing marker beside the changed file throws here.
-                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-                ' The marker text must contain a backslash, or Remove(-1) throws.
-                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+                Dim file1 As String = My.Computer.FileSystem.ReadAllText(filepath & "-sync1.syncit")
+                Dim file2 As String = My.Computer.FileSystem.ReadAllText(filepath & "-sync2.syncit")
                 My.Computer.FileSystem.CopyFile(file1, file2, True)
             Catch ex As IO.IOException
                 ' A missing marker, or a file still held open, ends this sync; fsyncing1 still drops below.
@@ -82,15 +78,12 @@ Module FFSW
     End Sub
 
     Sub FSW2Changed(ByVal source As System.Object, ByVal e As System.IO.FileSystemEventArgs)
-        Dim dir As String = e.FullPath
+        Dim filepath As String = e.FullPath
 
         If Raise("fsyncing2", "fsyncing1") Then
-            Dim sync1 As String, sync2 As String
             Try
-                Dim file1 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync1.syncit")
-                sync1 = file1.Remove(file1.LastIndexOfAny("\")) 'Remove filename
-                Dim file2 As String = My.Computer.FileSystem.ReadAllText(dir & "-sync2.syncit")
-                sync2 = file2.Remove(file2.LastIndexOfAny("\")) 'Remove filename
+                Dim file1 As String = My.Computer.FileSystem.ReadAllText(filepath & "-sync1.syncit")
+                Dim file2 As String = My.Computer.FileSystem.ReadAllText(filepath & "-sync2.syncit")
                 ' Copies side 2 over side 1, the reverse of FSW1Changed.
                 My.Computer.FileSystem.CopyFile(file2, file1, True)
             Catch ex As IO.IOException

@@ -73,7 +73,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             ' While a side-2 handler has syncing2 raised, this event is dropped, so copies made into
             ' this folder are not sent back.
@@ -107,7 +106,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing1", "syncing2") Then
                 Try
@@ -153,7 +151,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing1", "syncing2") Then
                 Try
@@ -192,7 +189,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing1", "syncing2") Then
                 Try
@@ -247,7 +243,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             ' Both sides read the same pair of .syncit files, so path1 is always side 1 no matter
             ' which side raised the event.
@@ -272,7 +267,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing2", "syncing1") Then
                 Try
@@ -309,7 +303,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing2", "syncing1") Then
                 Try
@@ -346,7 +339,6 @@ Module FSW
         SyncLock source
 
             Dim rootsync = e.FullPath.Remove(e.FullPath.LastIndexOfAny("\/"))
-            Dim rootsync2 = rootsync.Remove(rootsync.LastIndexOfAny("\/"))
 
             If Raise("syncing2", "syncing1") Then
                 Try
